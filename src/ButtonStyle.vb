@@ -13,7 +13,7 @@ Public Class ButtonStyle
     ''' Order is fixed: start, end, highlight; any other length throws. Fields are set directly, so
     ''' no StyleChanged is raised.
     ''' </summary>
-    Public Sub New(ByVal colors() As Color)
+    Public Sub New(ByVal ParamArray colors() As Color)
         If colors.Length <> 3 Then Throw New ArgumentException("Must specify three colors!")
         _ColorStart = colors(0)
         _ColorEnd = colors(1)
