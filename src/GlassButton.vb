@@ -504,6 +504,7 @@ Imports System.Drawing.Drawing2D
         gp.AddArc(rect.Width - rect.Height + xoffset, 0 + yoffset, rect.Height, rect.Height, 270, 90)
         gp.AddArc(rect.Width - rect.Height + xoffset, 0 + yoffset, rect.Height, rect.Height, 0, 90)
         gp.AddArc(0 + xoffset, 0 + yoffset, rect.Height, rect.Height, 90, 90)
+        gp.CloseFigure()
         Return gp
     End Function
 
@@ -515,6 +516,7 @@ Imports System.Drawing.Drawing2D
         gp.AddLine(nCurve + xoffset, 0 + yoffset, rect.Width, 0 + yoffset)
         gp.AddLine(rect.Width, rect.Height + xoffset, nCurve + yoffset, rect.Height + yoffset)
         gp.AddArc(0 + xoffset, 0 + yoffset, rect.Height, rect.Height, 90, 90)
+        gp.CloseFigure()
         Return gp
     End Function
 
@@ -526,6 +528,7 @@ Imports System.Drawing.Drawing2D
         gp.AddArc(rect.Width - rect.Height + xoffset, 0 + yoffset, rect.Height, rect.Height, 270, 90)
         gp.AddArc(rect.Width - rect.Height + xoffset, 0 + yoffset, rect.Height, rect.Height, 0, 90)
         gp.AddLine(rect.Width - nCurve + xoffset, rect.Height + xoffset, 0, rect.Height + yoffset)
+        gp.CloseFigure()
         Return gp
     End Function
 
@@ -558,6 +561,7 @@ Imports System.Drawing.Drawing2D
             gp.AddLine(rect.Width - i, nCurve, rect.Width - i, rect.Height)
             gp.AddLine(rect.Width - i, rect.Height, i, rect.Height)
         End If
+        gp.CloseFigure()
         Return gp
     End Function
 

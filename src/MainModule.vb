@@ -306,7 +306,7 @@ Module MainModule
             For intIndex = 0 To 49
                 If System.IO.File.Exists(Application.StartupPath & "\" & intIndex.ToString & "Pic.gif") = True And ImageInfoArray(intIndex).Enabled = True Then
                     Dim i As Image
-                    i = System.Drawing.Image.FromFile(Application.StartupPath & "\" & intIndex.ToString & "Pic.gif")
+                    i = System.Drawing.Image.FromFile((Application.StartupPath & "\" & intIndex.ToString & "Pic.gif").Replace("\"c, IO.Path.DirectorySeparatorChar))
                     ' Image.FromFile keeps the file locked until disposed. Copying into a new
                     ' Bitmap and disposing the original frees the gif, so the next download can
                     ' overwrite it.
@@ -324,7 +324,7 @@ Module MainModule
         Try
             If System.IO.File.Exists(NewOrignalWallpaperString) = True Then
                 Dim i As Image
-                i = System.Drawing.Image.FromFile(NewOrignalWallpaperString)
+                i = System.Drawing.Image.FromFile(NewOrignalWallpaperString.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 bWallPaper = New Bitmap(i)
                 i.Dispose()
             End If
