@@ -145,7 +145,7 @@ Friend Module Desktop
                 exitTimer.Stop()
                 seen.Menu = String.Join(" ", NotifyIcon1.ContextMenu.MenuItems.Cast(Of MenuItem).Select(Function(m) m.Text))
                 seen.Running = NotifyIcon1.Visible AndAlso Timer1.Enabled
-                NotifyIcon1.ContextMenu.MenuItems(3).PerformClick()
+                Click("Exit")
             End Sub
         Application.DoEvents()
         exitTimer.Start()
