@@ -108,6 +108,7 @@ Module MainModule
         NewForm.nudTop.Value = CInt(ImageInfoArray(0).ImageTop)
         NewForm.txtDescription.Text = ImageInfoArray(0).Description
         NewForm.ShowDialog()
+        NewForm.Dispose()
 
         ' Images are fetched and the desktop redrawn only if OptionsSaved became True while the
         ' dialog was open.

@@ -6,9 +6,11 @@ Public Class OptionsTests
                  "X0BorderColor", Color.Red.ToArgb.ToString, "X0SizeOfImage", "150", "X0Left", "7", "X0Top", "8", "X0Enabled", "True")
         Dim before As String = File.ReadAllText(StartupFile("Settings.xml"))
         Dim shown As String = ""
+        Dim handed As Form = Nothing
         Dim printed = WallpapersSet(
             Sub() WithDialogs(Sub() Click("Options"),
                 Sub(f)
+                    handed = f
                     Dim o = DirectCast(f, frmOptions)
                     shown = String.Join(" ", o.nudArrayNumber.Value, o.txtDescription.Text, o.txtURLRadarImageFile.Text, o.nudBorderWidth.Value,
                                         o.Panel1.BackColor.ToArgb = Color.Red.ToArgb, o.nudImageSize.Value, o.nudLeft.Value, o.nudTop.Value,
@@ -17,6 +19,7 @@ Public Class OptionsTests
                     o.GlassButton4.PerformClick()
                 End Sub))
         Assert.Equal("1 Home http://127.0.0.1/a.gif 5 True 150 7 8 True 15", shown)
+        Assert.True(handed.IsDisposed)
         Assert.False(OptionsSaved)
         Assert.Equal(before, File.ReadAllText(StartupFile("Settings.xml")))
         Assert.Equal("", printed)
