@@ -204,6 +204,7 @@ Module MainModule
         ' The help file is expected beside the executable. A failure to open it is only logged.
         Try
             Dim myProcess As Process = Process.Start(Application.StartupPath & "\DesktopRadar.chm")
+            If Not myProcess Is Nothing Then myProcess.Dispose()
         Catch ex As Exception
             LogInfo("Error starting help file: " & ex.Message)
         End Try
@@ -267,10 +268,14 @@ Module MainModule
     Private Function GetWallpaper() As String
         Dim WallPaperpath As RegistryKey
 
-        ' The key is opened read-only. GetValue returns "" when the Wallpaper value is absent.
+        ' The key is opened read-only. The path is "" when the key or its Wallpaper value is absent.
         WallPaperpath = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\Desktop\General", False)
 
-        Dim WallPaperFilePath As String = WallPaperpath.GetValue("Wallpaper", "").ToString
+        Dim WallPaperFilePath As String = ""
+        If Not WallPaperpath Is Nothing Then
+            WallPaperFilePath = WallPaperpath.GetValue("Wallpaper", "").ToString
+            WallPaperpath.Close()
+        End If
         OrignalWallpaperString = WallPaperFilePath
         ' The wallpaper is copied beside the program under its own file name, overwriting any
         ' earlier copy. Drawing uses the copy, so the original file is not changed.
@@ -350,10 +355,13 @@ Module MainModule
                         ' commonly use. In that case the image is redrawn into a new 32-bit bitmap
                         ' so later drawing works.
                         gRadar(intIndex) = Graphics.FromImage(bRadarImage(intIndex))
+                        gRadar(intIndex).Dispose()
                     Catch ex As Exception
                         bRadargraphics(intIndex) = New Bitmap(bRadarImage(intIndex).Width, bRadarImage(intIndex).Height)
                         gg = Graphics.FromImage(bRadargraphics(intIndex))
                         gg.DrawImage(bRadarImage(intIndex), New Rectangle(0, 0, bRadargraphics(intIndex).Width, bRadargraphics(intIndex).Height), 0, 0, bRadarImage(intIndex).Width, bRadarImage(intIndex).Height, GraphicsUnit.Pixel)
+                        gg.Dispose()
+                        bRadarImage(intIndex).Dispose()
                         bRadarImage(intIndex) = bRadargraphics(intIndex)
                     End Try
                 End If
@@ -365,11 +373,11 @@ Module MainModule
                 LogInfo("Graphics Bitmap Creation Error: " & ex.Message & ex.StackTrace.ToString)
             Loop
         End Try
-        g = Graphics.FromImage(bWallPaper)
 
         Try
+            g = Graphics.FromImage(bWallPaper)
             For intIndex = 0 To 49
-                If ImageInfoArray(intIndex).SourcePath <> "" And ImageInfoArray(intIndex).Enabled = True Then
+                If ImageInfoArray(intIndex).SourcePath <> "" And ImageInfoArray(intIndex).Enabled = True And Not bRadarImage(intIndex) Is Nothing Then
                     Dim bb As Pen
                     bb = New Pen(ImageInfoArray(intIndex).BorderColor)
                     bb.Width = CInt(ImageInfoArray(intIndex).BorderWidth)
@@ -386,10 +394,14 @@ Module MainModule
                     ' This saves after every drawn entry, so the file on disk always holds all the
                     ' entries drawn so far.
                     bWallPaper.Save(NewWallpaperImageString, Imaging.ImageFormat.Bmp)
+                    bb.Dispose()
                 End If
-                ' The reference is cleared whether or not the entry was drawn.
+                ' The bitmap is disposed and the reference cleared whether or not the entry was drawn.
+                If Not bRadarImage(intIndex) Is Nothing Then bRadarImage(intIndex).Dispose()
                 bRadarImage(intIndex) = Nothing
             Next
+            g.Dispose()
+            bWallPaper.Dispose()
         Catch ex As Exception
             LogInfo("Copy Image and Box Error: " & ex.Message & ex.StackTrace.ToString)
             Do Until ex.InnerException Is Nothing

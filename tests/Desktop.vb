@@ -16,7 +16,7 @@ End Class
 ''' </summary>
 Public Class DesktopFixture
     Implements IDisposable
-    Private Const WallpaperKey As String = "Software\Microsoft\Internet Explorer\Desktop\General"
+    Friend Const WallpaperKey As String = "Software\Microsoft\Internet Explorer\Desktop\General"
     Private ReadOnly OldWallpaper As Object
 
     Public Sub New()

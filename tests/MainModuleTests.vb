@@ -63,16 +63,33 @@ Public Class MainModuleTests
         Assert.Equal(Color.Yellow.ToArgb, Drawn(30, 20))
         Assert.Contains(NewWallpaperImageString, printed)
         Assert.True(Timer1.Enabled)
+
+        ' A wallpaper whose file is gone, or no wallpaper key at all: logged, and the timer runs on.
+        Dim registry = Microsoft.Win32.Registry.CurrentUser
+        Try
+            registry.CreateSubKey(DesktopFixture.WallpaperKey).SetValue("Wallpaper", Path.Combine(Folder, "gone.png"))
+            Run("Timer1_Elapsed", Nothing, Nothing)
+            Assert.True(Timer1.Enabled)
+            registry.DeleteSubKeyTree(DesktopFixture.WallpaperKey)
+            Run("Timer1_Elapsed", Nothing, Nothing)
+            Assert.True(Timer1.Enabled)
+            Assert.Contains("Copy Image and Box Error: ", Log())
+        Finally
+            registry.CreateSubKey(DesktopFixture.WallpaperKey).SetValue("Wallpaper", Wallpaper)
+        End Try
     End Sub
 
     <Fact> Public Sub DownloadAndImageErrorsAreLogged()
         File.WriteAllText(Path.Combine(Folder, "text.gif"), "not a picture")
         Settings("X0SourcePath", New Uri(Path.Combine(Folder, "missing.gif")).AbsoluteUri, "X0Enabled", "True",
-                 "X1SourcePath", New Uri(Path.Combine(Folder, "text.gif")).AbsoluteUri, "X1Enabled", "True")
+                 "X1SourcePath", Picture("a.png", Color.Red, 40, 20), "X1Enabled", "True",
+                 "X2SourcePath", New Uri(Path.Combine(Folder, "text.gif")).AbsoluteUri, "X2Enabled", "True")
         Dim boxes = WithDialogs(Sub() Run("Timer1_Elapsed", Nothing, Nothing))
         Assert.Contains("Webby Download Error: ", Log())
         Assert.Contains("Bitmap Array Creation Error: ", Log())
         Assert.Empty(boxes)
+        ' The slot after the failed download is drawn all the same.
+        Assert.Equal(Color.Red.ToArgb, Drawn(30, 20))
     End Sub
 
     <Fact> Public Sub SessionEndCancelsAndRestoresTheWallpaper()
