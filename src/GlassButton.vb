@@ -352,6 +352,7 @@ Imports System.Drawing.Drawing2D
             ' pixel.
             Dim m As New System.Drawing.Drawing2D.Matrix(0.5, 0, 0, 0.5, _DropShadowOffsetX, _DropShadowOffsetY)
             g.Transform = m
+            Dim brShadow As New SolidBrush(Color.FromArgb(_DropShadowStrength, _DropShadowColor))
 
             ' The values 16, 32 and 64 are ContentAlignment.MiddleLeft, MiddleCenter and
             ' MiddleRight. Any other TextAlign value draws no shadow here and no text below.
@@ -359,15 +360,16 @@ Imports System.Drawing.Drawing2D
                 ' The shadow text is placed in full-size coordinates, because the 0.5 transform
                 ' does the scaling. For a 100 by 40 button with text 40 by 14, it is drawn at (30,
                 ' 13).
-                g.DrawString(Me.Text, Me.Font, New SolidBrush(Color.FromArgb(_DropShadowStrength, _DropShadowColor)), (Me.Width - CLng(szText.Width)) \ 2, (Me.Height - CLng(szText.Height)) \ 2)
+                g.DrawString(Me.Text, Me.Font, brShadow, (Me.Width - CLng(szText.Width)) \ 2, (Me.Height - CLng(szText.Height)) \ 2)
             End If
             If Me.TextAlign = 16 Then 'left
-                g.DrawString(Me.Text, Me.Font, New SolidBrush(Color.FromArgb(_DropShadowStrength, _DropShadowColor)), 1, (Me.Height - CLng(szText.Height)) \ 2)
+                g.DrawString(Me.Text, Me.Font, brShadow, 1, (Me.Height - CLng(szText.Height)) \ 2)
             End If
             If Me.TextAlign = 64 Then 'right
                 ' Right-aligned text ends exactly at the right edge, with no margin.
-                g.DrawString(Me.Text, Me.Font, New SolidBrush(Color.FromArgb(_DropShadowStrength, _DropShadowColor)), Me.Width - CLng(szText.Width), (Me.Height - CLng(szText.Height)) \ 2)
+                g.DrawString(Me.Text, Me.Font, brShadow, Me.Width - CLng(szText.Width), (Me.Height - CLng(szText.Height)) \ 2)
             End If
+            brShadow.Dispose()
             g.Dispose()
         End If
 
@@ -412,6 +414,7 @@ Imports System.Drawing.Drawing2D
             ' The half-size bitmap is stretched over the whole client rectangle. The bicubic
             ' interpolation set above softens the scaled-up text into a blurred shadow.
             pevent.Graphics.DrawImage(bmDropShadow, Me.ClientRectangle, 0, 0, bmDropShadow.Width, bmDropShadow.Height, GraphicsUnit.Pixel)
+            bmDropShadow.Dispose()
         End If
 
         pevent.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -514,7 +517,7 @@ Imports System.Drawing.Drawing2D
         Dim nCurve As Integer = rect.Height \ 2
         gp.AddArc(0 + xoffset, 0 + yoffset, rect.Height, rect.Height, 180, 90)
         gp.AddLine(nCurve + xoffset, 0 + yoffset, rect.Width, 0 + yoffset)
-        gp.AddLine(rect.Width, rect.Height + xoffset, nCurve + yoffset, rect.Height + yoffset)
+        gp.AddLine(rect.Width, rect.Height + yoffset, nCurve + xoffset, rect.Height + yoffset)
         gp.AddArc(0 + xoffset, 0 + yoffset, rect.Height, rect.Height, 90, 90)
         gp.CloseFigure()
         Return gp
@@ -527,7 +530,7 @@ Imports System.Drawing.Drawing2D
         gp.AddLine(0, 0 + yoffset, rect.Width - nCurve + xoffset, 0 + yoffset)
         gp.AddArc(rect.Width - rect.Height + xoffset, 0 + yoffset, rect.Height, rect.Height, 270, 90)
         gp.AddArc(rect.Width - rect.Height + xoffset, 0 + yoffset, rect.Height, rect.Height, 0, 90)
-        gp.AddLine(rect.Width - nCurve + xoffset, rect.Height + xoffset, 0, rect.Height + yoffset)
+        gp.AddLine(rect.Width - nCurve + xoffset, rect.Height + yoffset, 0, rect.Height + yoffset)
         gp.CloseFigure()
         Return gp
     End Function
@@ -692,6 +695,7 @@ Imports System.Drawing.Drawing2D
     End Sub
 
     Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)
+        MyBase.OnEnabledChanged(e)
         Refresh()
     End Sub
 

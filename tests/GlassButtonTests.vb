@@ -39,8 +39,11 @@ Public Class GlassButtonTests
             Assert.Equal(Color.Lime.ToArgb, Painted(b))
             GetType(GlassButton).GetMethod("OnMouseDown", flags).Invoke(b, {New MouseEventArgs(MouseButtons.Left, 1, 50, 20, 0)})
             Assert.Equal(Color.Blue.ToArgb, Painted(b))
+            Dim raised As Boolean
+            AddHandler b.EnabledChanged, Sub() raised = True
             b.Enabled = False
             Assert.Equal(Color.DimGray.ToArgb, Painted(b))
+            Assert.True(raised)
         End Using
     End Sub
 End Class
