@@ -148,6 +148,7 @@ Public Class frmOptions
             ' Opens the file with its associated program. A failure is only logged, not shown to
             ' the user.
             objProcess = System.Diagnostics.Process.Start(Application.StartupPath & "\DesktopRadar.chm")
+            If Not objProcess Is Nothing Then objProcess.Dispose()
         Catch ex As Exception
             LogInfo("Error starting help file: " & ex.Message)
         End Try
@@ -177,7 +178,7 @@ Public Class frmOptions
     ''' any letter case. "radar.Gif" passes, while "radar.gif?x=1" fails. On failure the text box is
     ''' cleared.
     ''' </summary>
-    Private Function ValidURL(ByVal URL As String, ByVal errormessage As String) As Boolean
+    Private Function ValidURL(ByVal URL As String, ByRef errormessage As String) As Boolean
         ' 5/23/05
         Dim m_len As Integer
 
@@ -186,6 +187,7 @@ Public Class frmOptions
         If m_len > 0 Then
             If Not URL.ToUpper.EndsWith(".BMP", StringComparison.Ordinal) And Not URL.ToUpper.EndsWith(".JPG", StringComparison.Ordinal) And Not URL.ToUpper.EndsWith(".JPEG", StringComparison.Ordinal) And Not URL.ToUpper.EndsWith(".GIF", StringComparison.Ordinal) And Not URL.ToUpper.EndsWith(".PNG", StringComparison.Ordinal) And URL <> "" Then
                 txtURLRadarImageFile.Text = ""
+                errormessage = "The URL entered was not a link to an image file."
                 MsgBox("The URL entered was not a link to an image file." & vbNewLine & "A valid URL will end with an image filename extension of BMP, JPG, JPEG, GIF or PNG.", MsgBoxStyle.Information)
                 ValidURL = False
             Else
