@@ -354,18 +354,18 @@ Imports System.Drawing.Drawing2D
             g.Transform = m
             Dim brShadow As New SolidBrush(Color.FromArgb(_DropShadowStrength, _DropShadowColor))
 
-            ' The values 16, 32 and 64 are ContentAlignment.MiddleLeft, MiddleCenter and
-            ' MiddleRight. Any other TextAlign value draws no shadow here and no text below.
-            If Me.TextAlign = 32 Then 'centre
+            ' Only MiddleLeft, MiddleCenter and MiddleRight are drawn. Any other TextAlign value draws
+            ' no shadow here and no text below.
+            If Me.TextAlign = ContentAlignment.MiddleCenter Then
                 ' The shadow text is placed in full-size coordinates, because the 0.5 transform
                 ' does the scaling. For a 100 by 40 button with text 40 by 14, it is drawn at (30,
                 ' 13).
                 g.DrawString(Me.Text, Me.Font, brShadow, (Me.Width - CLng(szText.Width)) \ 2, (Me.Height - CLng(szText.Height)) \ 2)
             End If
-            If Me.TextAlign = 16 Then 'left
+            If Me.TextAlign = ContentAlignment.MiddleLeft Then
                 g.DrawString(Me.Text, Me.Font, brShadow, 1, (Me.Height - CLng(szText.Height)) \ 2)
             End If
-            If Me.TextAlign = 64 Then 'right
+            If Me.TextAlign = ContentAlignment.MiddleRight Then
                 ' Right-aligned text ends exactly at the right edge, with no margin.
                 g.DrawString(Me.Text, Me.Font, brShadow, Me.Width - CLng(szText.Width), (Me.Height - CLng(szText.Height)) \ 2)
             End If
@@ -421,27 +421,27 @@ Imports System.Drawing.Drawing2D
 
         'drawing text behind highlight
         If TextAboveHighlight = False Then
-            If Me.TextAlign = 32 Then 'centre
+            If Me.TextAlign = ContentAlignment.MiddleCenter Then
                 pevent.Graphics.DrawString(Me.Text, Me.Font, brText, (Me.Width - CLng(szText.Width)) \ 2, (Me.Height - CLng(szText.Height)) \ 2)
             End If
-            If Me.TextAlign = 16 Then 'left
+            If Me.TextAlign = ContentAlignment.MiddleLeft Then
                 pevent.Graphics.DrawString(Me.Text, Me.Font, brText, 1, (Me.Height - CLng(szText.Height)) \ 2)
             End If
-            If Me.TextAlign = 64 Then 'right
+            If Me.TextAlign = ContentAlignment.MiddleRight Then
                 pevent.Graphics.DrawString(Me.Text, Me.Font, brText, Me.Width - CLng(szText.Width), (Me.Height - CLng(szText.Height)) \ 2)
             End If
 
             If Not _ButtonImage Is Nothing Then
                 ' The image is copied so that MakeTransparent never alters the assigned
                 ' ButtonImage. The copy is disposed after drawing.
-                Dim words As Bitmap = New Bitmap(_ButtonImage)
+                Dim bmImage As Bitmap = New Bitmap(_ButtonImage)
                 ' The colour of the top-left pixel becomes transparent everywhere in the copy.
-                If _MakeImageTransparent Then words.MakeTransparent(words.GetPixel(0, 0))
+                If _MakeImageTransparent Then bmImage.MakeTransparent(bmImage.GetPixel(0, 0))
 
                 ' draw end
-                Dim drawlocation As New Point(CInt(Me.Width - words.Width) \ 2, CInt(Me.Height - words.Height) \ 2)
-                pevent.Graphics.DrawImage(words, drawlocation)
-                words.Dispose()
+                Dim drawlocation As New Point((Me.Width - bmImage.Width) \ 2, (Me.Height - bmImage.Height) \ 2)
+                pevent.Graphics.DrawImage(bmImage, drawlocation)
+                bmImage.Dispose()
             End If
         End If
 
@@ -473,24 +473,24 @@ Imports System.Drawing.Drawing2D
 
         'drawing text above highlight
         If TextAboveHighlight = True Then
-            If Me.TextAlign = 32 Then 'centre
+            If Me.TextAlign = ContentAlignment.MiddleCenter Then
                 pevent.Graphics.DrawString(Me.Text, Me.Font, brText, (Me.Width - CLng(szText.Width)) \ 2, (Me.Height - CLng(szText.Height)) \ 2)
             End If
-            If Me.TextAlign = 16 Then 'left
+            If Me.TextAlign = ContentAlignment.MiddleLeft Then
                 pevent.Graphics.DrawString(Me.Text, Me.Font, brText, 1, (Me.Height - CLng(szText.Height)) \ 2)
             End If
-            If Me.TextAlign = 64 Then 'right
+            If Me.TextAlign = ContentAlignment.MiddleRight Then
                 pevent.Graphics.DrawString(Me.Text, Me.Font, brText, Me.Width - CLng(szText.Width), (Me.Height - CLng(szText.Height)) \ 2)
             End If
 
             If Not _ButtonImage Is Nothing Then
-                Dim words As Bitmap = New Bitmap(_ButtonImage)
-                If _MakeImageTransparent Then words.MakeTransparent(words.GetPixel(0, 0))
+                Dim bmImage As Bitmap = New Bitmap(_ButtonImage)
+                If _MakeImageTransparent Then bmImage.MakeTransparent(bmImage.GetPixel(0, 0))
 
                 ' draw end
-                Dim drawlocation As New Point(CInt(Me.Width - words.Width) \ 2, CInt(Me.Height - words.Height) \ 2)
-                pevent.Graphics.DrawImage(words, drawlocation)
-                words.Dispose()
+                Dim drawlocation As New Point((Me.Width - bmImage.Width) \ 2, (Me.Height - bmImage.Height) \ 2)
+                pevent.Graphics.DrawImage(bmImage, drawlocation)
+                bmImage.Dispose()
             End If
         End If
 
