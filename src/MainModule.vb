@@ -101,11 +101,11 @@ Module MainModule
         NewForm.txtURLRadarImageFile.Text = ImageInfoArray(0).SourcePath
         NewForm.cbEnabled.Checked = ImageInfoArray(0).Enabled
         NewForm.nudRefreshInterval.Value = CInt(RefreshIntervalStr)
-        NewForm.nudBorderWidth.Value = CInt(ImageInfoArray(0).BorderWidth)
-        NewForm.nudImageSize.Value = CInt(ImageInfoArray(0).SizeOfImage)
+        NewForm.nudBorderWidth.Value = ImageInfoArray(0).BorderWidth
+        NewForm.nudImageSize.Value = ImageInfoArray(0).SizeOfImage
         NewForm.Panel1.BackColor = ImageInfoArray(0).BorderColor
-        NewForm.nudLeft.Value = CInt(ImageInfoArray(0).ImageLeft)
-        NewForm.nudTop.Value = CInt(ImageInfoArray(0).ImageTop)
+        NewForm.nudLeft.Value = ImageInfoArray(0).ImageLeft
+        NewForm.nudTop.Value = ImageInfoArray(0).ImageTop
         NewForm.txtDescription.Text = ImageInfoArray(0).Description
         NewForm.ShowDialog()
         NewForm.Dispose()
@@ -132,30 +132,29 @@ Module MainModule
                 Dim XMLDocument As New Xml.XmlDocument
                 XMLDocument.Load(Application.StartupPath & "\Settings.xml")
 
-                Dim nodlist As Xml.XmlNodeList
-                Dim nodX0Description As Xml.XmlNode
+                Dim nodSetting As Xml.XmlNode
                 Dim intIndex As Integer
-                nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/RefreshInterval")
-                RefreshIntervalStr = nodX0Description.InnerText
+                nodSetting = XMLDocument.SelectSingleNode("SettingsXML/RefreshInterval")
+                RefreshIntervalStr = nodSetting.InnerText
                 For intIndex = 0 To 49
                     ' Nodes are named "X<index><Field>", for example X0SourcePath.
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Description")
-                    ImageInfoArray(intIndex).Description = nodX0Description.InnerText
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "SourcePath")
-                    ImageInfoArray(intIndex).SourcePath = nodX0Description.InnerText
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "BorderWidth")
-                    ImageInfoArray(intIndex).BorderWidth = CInt(nodX0Description.InnerText)
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "BorderColor")
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Description")
+                    ImageInfoArray(intIndex).Description = nodSetting.InnerText
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "SourcePath")
+                    ImageInfoArray(intIndex).SourcePath = nodSetting.InnerText
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "BorderWidth")
+                    ImageInfoArray(intIndex).BorderWidth = CInt(nodSetting.InnerText)
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "BorderColor")
                     ' The colour is stored as a single ARGB integer.
-                    ImageInfoArray(intIndex).BorderColor = Color.FromArgb(CInt(nodX0Description.InnerText))
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "SizeOfImage")
-                    ImageInfoArray(intIndex).SizeOfImage = CInt(nodX0Description.InnerText)
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Left")
-                    ImageInfoArray(intIndex).ImageLeft = CInt(nodX0Description.InnerText)
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Top")
-                    ImageInfoArray(intIndex).ImageTop = CInt(nodX0Description.InnerText)
-                    nodX0Description = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Enabled")
-                    ImageInfoArray(intIndex).Enabled = CBool(nodX0Description.InnerText)
+                    ImageInfoArray(intIndex).BorderColor = Color.FromArgb(CInt(nodSetting.InnerText))
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "SizeOfImage")
+                    ImageInfoArray(intIndex).SizeOfImage = CInt(nodSetting.InnerText)
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Left")
+                    ImageInfoArray(intIndex).ImageLeft = CInt(nodSetting.InnerText)
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Top")
+                    ImageInfoArray(intIndex).ImageTop = CInt(nodSetting.InnerText)
+                    nodSetting = XMLDocument.SelectSingleNode("SettingsXML/X" & intIndex.ToString & "Enabled")
+                    ImageInfoArray(intIndex).Enabled = CBool(nodSetting.InnerText)
                 Next
             Catch ex As Exception
                 Dim intIndex As Integer
@@ -181,11 +180,11 @@ Module MainModule
             strWriter.WriteLine("  <RefreshInterval>10</RefreshInterval>")
             For intIndex = 0 To 49
                 strWriter.WriteLine("  <X" & intIndex.ToString & "SourcePath></X" & intIndex.ToString & "SourcePath>")
-                strWriter.WriteLine("  <X" & intIndex.ToString & "BorderWidth>" & CStr(3) & "</X" & intIndex.ToString & "BorderWidth>")
-                strWriter.WriteLine("  <X" & intIndex.ToString & "BorderColor>" & "-8388608" & "</X" & intIndex.ToString & "BorderColor>")
-                strWriter.WriteLine("  <X" & intIndex.ToString & "SizeOfImage>" & CStr(100) & "</X" & intIndex.ToString & "SizeOfImage>")
-                strWriter.WriteLine("  <X" & intIndex.ToString & "Left>" & CStr(10) & "</X" & intIndex.ToString & "Left>")
-                strWriter.WriteLine("  <X" & intIndex.ToString & "Top>" & CStr(10) & "</X" & intIndex.ToString & "Top>")
+                strWriter.WriteLine("  <X" & intIndex.ToString & "BorderWidth>3</X" & intIndex.ToString & "BorderWidth>")
+                strWriter.WriteLine("  <X" & intIndex.ToString & "BorderColor>" & Color.Maroon.ToArgb.ToString & "</X" & intIndex.ToString & "BorderColor>")
+                strWriter.WriteLine("  <X" & intIndex.ToString & "SizeOfImage>100</X" & intIndex.ToString & "SizeOfImage>")
+                strWriter.WriteLine("  <X" & intIndex.ToString & "Left>10</X" & intIndex.ToString & "Left>")
+                strWriter.WriteLine("  <X" & intIndex.ToString & "Top>10</X" & intIndex.ToString & "Top>")
                 strWriter.WriteLine("  <X" & intIndex.ToString & "Description></X" & intIndex.ToString & "Description>")
                 strWriter.WriteLine("  <X" & intIndex.ToString & "Enabled>False</X" & intIndex.ToString & "Enabled>")
             Next
@@ -256,7 +255,6 @@ Module MainModule
                                                         ByVal dwRop As Integer) As Boolean
 
     Friend Sub SetWallpaper(ByVal ImagePath As String)
-        Dim strImageString As String = ""
         Try
             ' These flags write the change to the user profile and broadcast it, so the desktop
             ' repaints.
@@ -380,12 +378,12 @@ Module MainModule
                 If ImageInfoArray(intIndex).SourcePath <> "" And ImageInfoArray(intIndex).Enabled = True And Not bRadarImage(intIndex) Is Nothing Then
                     Dim bb As Pen
                     bb = New Pen(ImageInfoArray(intIndex).BorderColor)
-                    bb.Width = CInt(ImageInfoArray(intIndex).BorderWidth)
+                    bb.Width = ImageInfoArray(intIndex).BorderWidth
                     ' SizeOfImage is a percentage, and "/" gives a Double in VB. For a 400x300
                     ' image at 50 with border 3, the inner rectangle is 200x150 at Left+3, Top+3,
                     ' and the outer one is 206x156 at Left, Top.
-                    Dim outerRectangle As Rectangle = New Rectangle(CInt(ImageInfoArray(intIndex).ImageLeft), CInt(ImageInfoArray(intIndex).ImageTop), CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100) + ImageInfoArray(intIndex).BorderWidth * 2), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100) + ImageInfoArray(intIndex).BorderWidth * 2))
-                    Dim rectangle2 As Rectangle = New Rectangle(CInt(ImageInfoArray(intIndex).ImageLeft) + ImageInfoArray(intIndex).BorderWidth, CInt(ImageInfoArray(intIndex).ImageTop) + ImageInfoArray(intIndex).BorderWidth, CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100)), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100)))
+                    Dim outerRectangle As Rectangle = New Rectangle(ImageInfoArray(intIndex).ImageLeft, ImageInfoArray(intIndex).ImageTop, CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100) + ImageInfoArray(intIndex).BorderWidth * 2), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100) + ImageInfoArray(intIndex).BorderWidth * 2))
+                    Dim rectangle2 As Rectangle = New Rectangle(ImageInfoArray(intIndex).ImageLeft + ImageInfoArray(intIndex).BorderWidth, ImageInfoArray(intIndex).ImageTop + ImageInfoArray(intIndex).BorderWidth, CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100)), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100)))
                     ' The outer frame is drawn first, then the image, then the inner rectangle
                     ' over the image's edge.
                     g.DrawRectangle(bb, outerRectangle)
