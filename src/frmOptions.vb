@@ -16,7 +16,6 @@ Public Class frmOptions
 
     Private Sub SaveSettings()
         Dim iCtr As Integer
-        Dim objNodeList As System.Xml.XmlNodeList
         Dim objNode As System.Xml.XmlNode
         Dim objXMLDoc As System.Xml.XmlDocument
         'dump the screen values into the array
