@@ -264,15 +264,15 @@ Module MainModule
         End Try
     End Sub
     Private Function GetWallpaper() As String
-        Dim WallPaperpath As RegistryKey
+        Dim WallPaperKey As RegistryKey
 
         ' The key is opened read-only. The path is "" when the key or its Wallpaper value is absent.
-        WallPaperpath = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\Desktop\General", False)
+        WallPaperKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Internet Explorer\Desktop\General", False)
 
         Dim WallPaperFilePath As String = ""
-        If Not WallPaperpath Is Nothing Then
-            WallPaperFilePath = WallPaperpath.GetValue("Wallpaper", "").ToString
-            WallPaperpath.Close()
+        If Not WallPaperKey Is Nothing Then
+            WallPaperFilePath = WallPaperKey.GetValue("Wallpaper", "").ToString
+            WallPaperKey.Close()
         End If
         OrignalWallpaperString = WallPaperFilePath
         ' The wallpaper is copied beside the program under its own file name, overwriting any
@@ -383,12 +383,12 @@ Module MainModule
                     ' image at 50 with border 3, the inner rectangle is 200x150 at Left+3, Top+3,
                     ' and the outer one is 206x156 at Left, Top.
                     Dim outerRectangle As Rectangle = New Rectangle(ImageInfoArray(intIndex).ImageLeft, ImageInfoArray(intIndex).ImageTop, CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100) + ImageInfoArray(intIndex).BorderWidth * 2), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100) + ImageInfoArray(intIndex).BorderWidth * 2))
-                    Dim rectangle2 As Rectangle = New Rectangle(ImageInfoArray(intIndex).ImageLeft + ImageInfoArray(intIndex).BorderWidth, ImageInfoArray(intIndex).ImageTop + ImageInfoArray(intIndex).BorderWidth, CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100)), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100)))
+                    Dim innerRectangle As Rectangle = New Rectangle(ImageInfoArray(intIndex).ImageLeft + ImageInfoArray(intIndex).BorderWidth, ImageInfoArray(intIndex).ImageTop + ImageInfoArray(intIndex).BorderWidth, CInt(bRadarImage(intIndex).Width * (ImageInfoArray(intIndex).SizeOfImage / 100)), CInt(bRadarImage(intIndex).Height * (ImageInfoArray(intIndex).SizeOfImage / 100)))
                     ' The outer frame is drawn first, then the image, then the inner rectangle
                     ' over the image's edge.
                     g.DrawRectangle(bb, outerRectangle)
-                    g.DrawImage(bRadarImage(intIndex), rectangle2)
-                    g.DrawRectangle(bb, rectangle2)
+                    g.DrawImage(bRadarImage(intIndex), innerRectangle)
+                    g.DrawRectangle(bb, innerRectangle)
                     ' This saves after every drawn entry, so the file on disk always holds all the
                     ' entries drawn so far.
                     bWallPaper.Save(NewWallpaperImageString, Imaging.ImageFormat.Bmp)
